@@ -1,0 +1,75 @@
+Partial Class frmSettings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tabSettings As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+
+    Friend WithEvents cmdApply As ptBtn.ptBtn
+    Friend WithEvents cmdCancel As ptBtn.ptBtn
+    Friend WithEvents cmdOk As ptBtn.ptBtn
+    Friend WithEvents chkPremium As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOnlyPremium As System.Windows.Forms.CheckBox
+    Friend WithEvents chkReuse As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+
+    Friend WithEvents chkLegacy As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOpera As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents chkFF As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
+    Friend WithEvents chkIE As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkRequireUS As System.Windows.Forms.CheckBox
+    Friend WithEvents chkChange As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRequireSSL As System.Windows.Forms.CheckBox
+    Friend WithEvents chkStartup As System.Windows.Forms.CheckBox
+    Friend WithEvents tckInterval As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblMin As System.Windows.Forms.Label
+    Friend WithEvents lstProgs As System.Windows.Forms.CheckedListBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents cmdOrder As ptBtn.ptBtn
+    Friend WithEvents chkOther As System.Windows.Forms.CheckBox
+    Friend WithEvents rdoTor As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoPremium As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoOpen As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoStandard As System.Windows.Forms.RadioButton
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents FsButton1 As ptBtn.ptBtn
+    Friend WithEvents lstDiscard As System.Windows.Forms.ListBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents txtAdd As System.Windows.Forms.TextBox
+    Friend WithEvents cmdRemove As ptBtn.ptBtn
+    Friend WithEvents lstSites As System.Windows.Forms.ListBox
+    Friend WithEvents cmdAdd As ptBtn.ptBtn
+    Friend WithEvents chkSetting As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents cmbAgent As System.Windows.Forms.ComboBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkBlockRefer As System.Windows.Forms.CheckBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents chkChrome As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents chkSafari As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents rdoDefaultAgent As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoBlankAgent As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoChangeAgent As System.Windows.Forms.RadioButton
+    Friend WithEvents chkEncrypt As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSmartSwitch As System.Windows.Forms.CheckBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents cmbShortcutHideIP As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbShortcutBringUp As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbShortcutDiscard As System.Windows.Forms.ComboBox
+End Class
