@@ -28,6 +28,7 @@ Public Class AppAPI
         CANCELED = 7
     End Enum
     Public Enum ProxyType
+        auto = 0
         standardProxy = 0
         openNetwork = 1
         torNetwork = 2
@@ -221,13 +222,14 @@ Public Class AppAPI
                             req.ContentLength = postData.Length + 2
 
                             post = New StreamWriter(req.GetRequestStream())
-                            post.WriteLine(postData)
+                            post.Write(postData & vbCrLf)
                             post.Close()
 
                             res = req.GetResponse()
                             str = New StreamReader(res.GetResponseStream())
                             ErrorCounter = 0
                             page = str.ReadToEnd()
+                            str.Close()
 
                             'Handle Warnings
                             warningIndex = page.IndexOf("WARNING: ")
@@ -541,7 +543,7 @@ Public Class AppAPI
     'Gets the user either based on the Location, and/or Sublocation
     Public Function SetPremiumLease(ByVal usePrivateIP As Boolean, ByVal cc As String, Optional ByVal ignoreCur As String = Nothing, Optional ByVal ignoreList() As String = Nothing, Optional lastIP As String = Nothing) As ProxyServer
         Try
-            Dim inPut As String = "cmd=phs&key=" & m_serial & "&cc=" & cc & "&iphist=" & m_iphist & "&smart=" & Math.Abs(CInt(DALVAVEXSettings.SmartSwitch)) & getHeaderModQuery()
+            Dim inPut As String = "cmd=phs&key=" & m_serial & "&cc=" & cc & "&iphist=" & m_iphist & "&smart=" & Math.Abs(CInt(HMIPSettings.SmartSwitch)) & getHeaderModQuery()
 
             If Not ignoreCur Is Nothing Then
                 inPut &= "&no=" & ignoreCur
@@ -582,12 +584,12 @@ Public Class AppAPI
     End Function
 
     Private Function getHeaderModQuery() As String
-        Dim q As String = "&refer=" & Math.Abs(CInt(DALVAVEXSettings.BlockRefer))
+        Dim q As String = "&refer=" & Math.Abs(CInt(HMIPSettings.BlockRefer))
         Try
-            If DALVAVEXSettings.UserAgent = WelroVelSettings.UserAgentSetting.Blank Then
+            If HMIPSettings.UserAgent = WelroVelSettings.UserAgentSetting.Blank Then
                 q &= "&agent=1"
-            ElseIf DALVAVEXSettings.UserAgent = WelroVelSettings.UserAgentSetting.Masquerading Then
-                Dim str As String = Web.HttpUtility.UrlEncode(DALVAVEXSettings.UserAgentString)
+            ElseIf HMIPSettings.UserAgent = WelroVelSettings.UserAgentSetting.Masquerading Then
+                Dim str As String = Web.HttpUtility.UrlEncode(HMIPSettings.UserAgentString)
                 q &= "&agent=2&agent_str=" & str
 
             End If
@@ -667,7 +669,7 @@ Public Class AppAPI
     End Sub
     Public Function FetchProxy(Optional ByVal forceSSL As Boolean = False, Optional ByVal forceUS As Boolean = False, Optional ByVal prxType As ProxyType = ProxyType.standardProxy, Optional ByVal ignoreCur As String = Nothing, Optional ByVal ignoreList() As String = Nothing) As ProxyServer
         Try
-            Dim inPut As String = "cmd=gip&key=" & m_serial & "&ssl=" & Math.Abs(CInt(forceSSL)) & "&us=" & Math.Abs(CInt(forceUS)) & "&open=" & prxType & "&iphist=" & m_iphist & "&smart=" & Math.Abs(CInt(DALVAVEXSettings.SmartSwitch)) & getHeaderModQuery()
+            Dim inPut As String = "cmd=gip&key=" & m_serial & "&ssl=" & Math.Abs(CInt(forceSSL)) & "&us=" & Math.Abs(CInt(forceUS)) & "&open=" & prxType & "&iphist=" & m_iphist & "&smart=" & Math.Abs(CInt(HMIPSettings.SmartSwitch)) & getHeaderModQuery()
 
             If Not ignoreCur Is Nothing Then
                 inPut &= "&no=" & ignoreCur
@@ -713,7 +715,7 @@ Public Class AppAPI
 
     Public Function ProxyFailed(Optional ByVal forceSSL As Boolean = False, Optional ByVal forceUS As Boolean = False, Optional ByVal prxType As ProxyType = ProxyType.standardProxy, Optional ByVal ignoreCur As String = Nothing, Optional ByVal ignoreList() As String = Nothing) As ProxyServer
         Try
-            Dim inPut As String = "cmd=fip&key=" & m_serial & "&ssl=" & Math.Abs(CInt(forceSSL)) & "&us=" & Math.Abs(CInt(forceUS)) & "&open=" & prxType & "&iphist=" & m_iphist & "&smart=" & Math.Abs(CInt(DALVAVEXSettings.SmartSwitch)) & getHeaderModQuery()
+            Dim inPut As String = "cmd=fip&key=" & m_serial & "&ssl=" & Math.Abs(CInt(forceSSL)) & "&us=" & Math.Abs(CInt(forceUS)) & "&open=" & prxType & "&iphist=" & m_iphist & "&smart=" & Math.Abs(CInt(HMIPSettings.SmartSwitch)) & getHeaderModQuery()
 
             If Not ignoreCur Is Nothing Then
                 inPut &= "&no=" & ignoreCur

@@ -99,6 +99,7 @@ Public Class MyAppContext
     ' singleton class!
     Public Sub New()
         _ni.Text = Application.ProductName
+        _ni.ContextMenu = New ContextMenu({New MenuItem("E&xit", AddressOf exitClicked)})
 
         ' Disposing on exit removes the tray icon instead of leaving it behind.
         AddHandler Application.ApplicationExit, AddressOf killIcon

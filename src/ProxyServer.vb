@@ -138,6 +138,7 @@ Public Class ProxyServer
             resp = req.GetResponse()
             reader = New System.IO.StreamReader(resp.GetResponseStream)
             data = reader.ReadToEnd
+            reader.Close()
 
             elitematch = elitereg.Match(data)
 
@@ -190,6 +191,7 @@ Public Class ProxyServer
             resp = req.GetResponse()
             reader = New System.IO.StreamReader(resp.GetResponseStream)
             data = reader.ReadToEnd
+            reader.Close()
 
             elitematch = elitereg.Match(data)
 
@@ -234,6 +236,7 @@ Public Class ProxyServer
             resp = req.GetResponse()
             reader = New System.IO.StreamReader(resp.GetResponseStream)
             data = reader.ReadToEnd
+            reader.Close()
 
             match = regex1.Match(data)
 

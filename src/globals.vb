@@ -466,3 +466,87 @@ Public Class SubLocation
     End Property
 
 End Class
+
+''' <summary>
+''' The program's shared state and its start.
+''' </summary>
+Module globals
+
+    ''' <summary>
+    ''' RUNNING is the default: a start with a stored key goes straight to the licence check.
+    ''' </summary>
+    Public Enum ApplicationState
+        RUNNING
+        FIRST_RUN
+        MUST_REG
+    End Enum
+
+    Public appState As ApplicationState = ApplicationState.RUNNING
+    ''' <summary>
+    ''' Set when the service could not hide the IP and legacy mode was turned on instead; it holds
+    ''' until the program restarts.
+    ''' </summary>
+    Public forceLeg As Boolean = False
+    Public Resources As New cResources
+    Public myAPI As AppAPI
+    Public AppContext As MyAppContext
+    Public myAppSettings As AppSettings
+    Public CCActive As Boolean = False
+    Public scaleX As Single = 1
+    Public scaleY As Single = 1
+    ''' <summary>
+    ''' The background colour the vendor's pages are drawn in, so they match frmBackground.
+    ''' </summary>
+    Public bgColor As String = "f1f1f1"
+    Public PRODUCT_ID As String = My.Resources.PRODUCT_ID
+
+    ''' <summary>
+    ''' The program's folder, with a trailing separator.
+    ''' </summary>
+    Public Function FilePath() As String
+        Return Application.StartupPath & IO.Path.DirectorySeparatorChar
+    End Function
+
+    Public Sub expireDialog()
+        If MsgBox("Your " & Application.ProductName & " key has expired. Would you like to visit our website where you can renew it?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Key Expired!") = MsgBoxResult.Yes Then
+            Try
+                Process.Start("http://www.proxyservice.example/renew.shtml?key=" & myAPI.ProductKey)
+            Catch
+            End Try
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Creates the objects that the whole program shares, once.
+    ''' </summary>
+    Public Sub createShared()
+        myAppSettings = New AppSettings
+        myAPI = New AppAPI
+        AppContext = New MyAppContext
+        HMIPSettings = New WelroVelSettings(myAppSettings)
+        CCSettings = New ccprf.ccprf
+        CCActive = True
+    End Sub
+
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        Application.SetCompatibleTextRenderingDefault(False)
+        Using g As Graphics = Graphics.FromHwnd(IntPtr.Zero)
+            scaleX = g.DpiX / 96
+            scaleY = g.DpiY / 96
+        End Using
+
+        createShared()
+        myAPI.ProductKey = myAppSettings.getValue("key", "")
+        ' Without a stored key the user is asked for one first; the loader checks a stored key.
+        If myAPI.ProductKey = "" Then
+            appState = ApplicationState.FIRST_RUN
+            AppContext.MainForm = New key
+        Else
+            AppContext.MainForm = New loader
+        End If
+        AppContext.showIcon()
+        Application.Run(AppContext)
+    End Sub
+
+End Module

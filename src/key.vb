@@ -193,7 +193,7 @@ Public Class key
             Case AuthStatus.FAILED_SERIAL
                 MsgBox("The key provided appears to be invalid. Please check you entry and try again.", MsgBoxStyle.Critical, "Invalid Key")
 
-            Case AuthStatus.OLD_HMIP_KEY
+            Case AuthStatus.OLD_DALVAVEX_KEY
                 Dim hmipKey As New frmOldKey
                 hmipKey.txtKey.Text = final
                 hmipKey.ShowDialog()

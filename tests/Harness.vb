@@ -1,0 +1,148 @@
+Imports System.Diagnostics
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the tests' WinForms work on one thread with a message loop, answers the modal windows that
+''' open, and sets up the program's shared objects as Sub Main does.
+''' </summary>
+Public Module Harness
+
+    Private s_invoker As Control
+
+    ''' <summary>
+    ''' Runs action on the UI thread and rethrows what it throws.
+    ''' </summary>
+    Public Sub OnUI(ByVal action As Action)
+        If s_invoker Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            Dim thread As New Thread(
+                Sub()
+                    s_invoker = New Control()
+                    s_invoker.CreateControl()
+                    ready.Set()
+                    ' The program's own Application.Exit ends a loop; the next one takes over.
+                    Do
+                        Application.Run()
+                    Loop
+                End Sub)
+            thread.SetApartmentState(ApartmentState.STA)
+            thread.IsBackground = True
+            thread.Start()
+            ready.WaitOne()
+        End If
+        Dim failure As Exception = Nothing
+        s_invoker.Invoke(New MethodInvoker(
+            Sub()
+                Try
+                    action()
+                Catch ex As Exception
+                    failure = ex
+                End Try
+            End Sub))
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' Pumps messages until done holds, for at most the given seconds.
+    ''' </summary>
+    Public Function PumpUntil(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim deadline As Date = Date.Now.AddSeconds(seconds)
+        While Not done()
+            If Date.Now > deadline Then Return False
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Runs action while answering each modal window that opens, in turn, with the next handler.
+    ''' Returns what each window said: a message box's text, else the window's title.
+    ''' </summary>
+    Public Function Answering(ByVal action As Action, ByVal ParamArray handlers() As Action(Of Form)) As List(Of String)
+        Dim said As New List(Of String)
+        Dim pending As New Queue(Of Action(Of Form))(handlers)
+        Dim handled As New HashSet(Of Form)
+        Dim timer As New Windows.Forms.Timer With {.Interval = 150}
+        AddHandler timer.Tick,
+            Sub()
+                For Each open As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+                    If open.Modal AndAlso open.Visible AndAlso Not handled.Contains(open) Then
+                        handled.Add(open)
+                        said.Add(WhatItSays(open))
+                        If pending.Count = 0 Then
+                            open.Close()
+                        Else
+                            pending.Dequeue()(open)
+                        End If
+                        Exit For
+                    End If
+                Next
+            End Sub
+        timer.Start()
+        Try
+            action()
+        Finally
+            timer.Stop()
+        End Try
+        Assert.True(pending.Count = 0, "Windows expected but not seen: " & pending.Count & "; seen: " & String.Join(" | ", said))
+        Return said
+    End Function
+
+    Private Function WhatItSays(ByVal window As Form) As String
+        Dim text As FieldInfo = window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If text Is Nothing Then Return window.Text
+        Return CStr(text.GetValue(window))
+    End Function
+
+    ''' <summary>
+    ''' Gives box the focus and sends it real key presses through the X server: xdotool's verb "type"
+    ''' with text, or "key" with key names such as ctrl+v.
+    ''' </summary>
+    Public Sub TypeInto(ByVal box As Control, ByVal verb As String, ByVal keys As String)
+        box.Focus()
+        Dim xdotool As Process = Process.Start(New ProcessStartInfo("xdotool", "windowfocus " & box.FindForm().Handle.ToInt64() & " " & verb & " --delay 30 " & keys) With {.UseShellExecute = False})
+        Assert.True(PumpUntil(Function() xdotool.HasExited))
+        ' The last key events may still be on their way.
+        Dim settle As Date = Date.Now.AddMilliseconds(300)
+        PumpUntil(Function() Date.Now > settle)
+    End Sub
+
+    ''' <summary>
+    ''' A handler that presses the window's button with this text (mnemonic ampersands aside).
+    ''' </summary>
+    Public Function Press(ByVal caption As String) As Action(Of Form)
+        Return Sub(window)
+                   Dim button As Button = FindButton(window, caption)
+                   If button Is Nothing Then
+                       window.Close()
+                       Throw New InvalidOperationException("No button " & caption & " on the window that said: " & WhatItSays(window))
+                   End If
+                   button.PerformClick()
+               End Sub
+    End Function
+
+    Public Function FindButton(ByVal parent As Control, ByVal caption As String) As Button
+        For Each child As Control In parent.Controls
+            If TypeOf child Is Button AndAlso child.Text.Replace("&", "") = caption Then Return CType(child, Button)
+            Dim inner As Button = FindButton(child, caption)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' What Sub Main sets up, over settings that start empty.
+    ''' </summary>
+    Public Sub FreshProgram()
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\" & Application.ProductName, False)
+        If AppContext IsNot Nothing Then AppContext.appIcon.Dispose()
+        globals.appState = globals.ApplicationState.RUNNING
+        globals.forceLeg = False
+        globals.createShared()
+    End Sub
+
+End Module
