@@ -137,8 +137,22 @@ Public Module Harness
     ''' <summary>
     ''' What Sub Main sets up, over settings that start empty.
     ''' </summary>
+    Public Function CaptureConsole(ByVal action As Action) As String
+        Dim original As IO.TextWriter = Console.Out
+        Dim captured As New IO.StringWriter()
+        Console.SetOut(captured)
+        Try
+            action()
+        Finally
+            Console.SetOut(original)
+        End Try
+        Return captured.ToString()
+    End Function
+
     Public Sub FreshProgram()
-        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\" & Application.ProductName, False)
+        ' The settings start empty: test.runsettings gives the tests a home, and so a registry, of their own.
+        Assert.Equal("/tmp/welrovel-tests-home", Environment.GetEnvironmentVariable("HOME"))
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software", False)
         If AppContext IsNot Nothing Then AppContext.appIcon.Dispose()
         globals.appState = globals.ApplicationState.RUNNING
         globals.forceLeg = False
@@ -146,3 +160,44 @@ Public Module Harness
     End Sub
 
 End Module
+
+''' <summary>
+''' A second API stand-in, started with its premium option, which only a test may pass.
+''' </summary>
+Public Class PremiumApi
+    Implements IDisposable
+
+    Public Const URL As String = "http://127.0.0.4/"
+    Private m_server As Process
+
+    Public Sub New()
+        Dim exe As String = IO.Path.Combine(Repository(), "stubs", "out", "server", "ApiServer.exe")
+        m_server = Process.Start(New ProcessStartInfo("mono", """" & exe & """ --premium --api http://127.0.0.4:80/") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        m_server.BeginOutputReadLine()
+        Dim deadline As Date = Date.Now.AddSeconds(20)
+        Do
+            Try
+                Using client As New Net.WebClient()
+                    If client.UploadString(URL, "cmd=auw").StartsWith("STATUS") Then Exit Do
+                End Using
+            Catch ex As Net.WebException
+                If Date.Now > deadline Then Throw
+                Threading.Thread.Sleep(200)
+            End Try
+        Loop
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_server.Kill()
+        m_server.WaitForExit()
+    End Sub
+
+    Public Shared Function Repository() As String
+        Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not IO.Directory.Exists(IO.Path.Combine(folder, "stubs"))
+            folder = IO.Path.GetDirectoryName(folder)
+        End While
+        Return folder
+    End Function
+
+End Class
