@@ -163,6 +163,7 @@ Partial Class frmMain
         Me.ActivityLog.Name = "ActivityLog"
         Me.ActivityLog.Size = New System.Drawing.Size(429, 56)
         Me.ActivityLog.TabIndex = 12
+        Me.ActivityLog.Visible = False
         '
         'tmrChange
         '

@@ -201,3 +201,43 @@ Public Class PremiumApi
     End Function
 
 End Class
+
+''' <summary>
+''' A web server of the test's own that answers each request with the next of its pages (the last
+''' one again once they run out), and keeps the bodies it was sent.
+''' </summary>
+Public Class PageServer
+    Implements IDisposable
+
+    Public Const URL As String = "http://127.0.0.1:8642/"
+    Public ReadOnly Bodies As New List(Of String)
+    Private m_listener As New Net.HttpListener()
+
+    Public Sub New(ByVal ParamArray pages() As String)
+        m_listener.Prefixes.Add(URL)
+        m_listener.Start()
+        Dim serving As New Thread(
+            Sub()
+                Dim served As Integer = 0
+                Try
+                    Do
+                        Dim context As Net.HttpListenerContext = m_listener.GetContext()
+                        Bodies.Add(New IO.StreamReader(context.Request.InputStream).ReadToEnd())
+                        Dim page() As Byte = Text.Encoding.ASCII.GetBytes(pages(Math.Min(served, pages.Length - 1)))
+                        served += 1
+                        context.Response.OutputStream.Write(page, 0, page.Length)
+                        context.Response.Close()
+                    Loop
+                Catch ex As Exception
+                    ' The listener was stopped.
+                End Try
+            End Sub)
+        serving.IsBackground = True
+        serving.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_listener.Close()
+    End Sub
+
+End Class

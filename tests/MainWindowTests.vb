@@ -53,7 +53,8 @@ Public Class MainWindowTests
                 Assert.Equal("Your IP is hidden", window.lblStatus.Text)
                 Assert.False(HMIPSettings.EnableLegacyMode)
                 Assert.DoesNotContain("network.proxy.http", File.ReadAllText(m_prefs))
-                window.Close()
+                ' Closing the window takes the proxy out of the service.
+                Assert.Contains("PCProxyLib: clear", CaptureConsole(Sub() window.Close()))
             End Sub)
     End Sub
 
@@ -199,6 +200,107 @@ Public Class MainWindowTests
                 Assert.True(globals.forceLeg)
                 Assert.True(New WelroVelSettings(New AppSettings).EnableLegacyMode)
                 Assert.Contains("""127.0.0.11""", File.ReadAllText(m_prefs))
+                window.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenNetworkProxiesGoIntoTheBrowsersEvenOutsideLegacyMode()
+        OnUI(
+            Sub()
+                Dim window = OpenMain()
+                HMIPSettings.UseOpenProxies = True
+                Dim told = CaptureConsole(Sub() window.cmdHide.PerformClick())
+                Assert.Equal("127.0.0.15", window.lblIP.Text)
+                Assert.DoesNotContain("tblCurProxy", told)
+                Assert.Contains("""127.0.0.15""", File.ReadAllText(m_prefs))
+                window.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ShortcutsHideAndShowWhileTheWindowHasTheKeyboard()
+        OnUI(
+            Sub()
+                Dim window = OpenMain()
+                HMIPSettings.Shortcut_HideIP = Shortcut.CtrlF5
+                HMIPSettings.Shortcut_ShowIP = Shortcut.CtrlF6
+                TypeInto(window.cmdSettings, "key", "ctrl+F5")
+                Assert.Equal("127.0.0.11", window.lblIP.Text)
+                TypeInto(window.cmdSettings, "key", "ctrl+F6")
+                Assert.Equal(REAL_IP, window.lblIP.Text)
+                window.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TrayLeftClickChangesTheIPWhenSetTo()
+        OnUI(
+            Sub()
+                Dim window = OpenMain()
+                HMIPSettings.LeftClickChangeIP = True
+                window.cmdHide.PerformClick()
+                Dim trayClick = GetType(MyAppContext).GetMethod("trayClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                trayClick.Invoke(AppContext, {Nothing, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                Assert.Equal("127.0.0.12", window.lblIP.Text)
+                window.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WarningLinesAreShownInOneMessage()
+        Using server As New PageServer("STATUS: 0" & vbLf & "WARNING: Service notice" & vbLf & "Second line" & vbLf & vbLf)
+            OnUI(
+                Sub()
+                    FreshProgram()
+                    myAPI = New TestAPI(REAL_IP, PageServer.URL, demo:=False)
+                    Dim window As New frmMain
+                    Dim said = Answering(Sub() window.Show(), Press("OK"))
+                    Assert.Equal({"Service notice" & vbCrLf & "Second line"}, said)
+                    window.Close()
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AppliedSettingsReachTheProxyInUseTheTimersAndTheLog()
+        OnUI(
+            Sub()
+                Dim window = OpenMain()
+                window.cmdHide.PerformClick()
+                Assert.False(window.ActivityLog.Visible)
+
+                HMIPSettings.EnableLegacyMode = True
+                HMIPSettings.ChangeIPEnabled = True
+                HMIPSettings.ChangeIPInterval = 5
+                HMIPSettings.ShowActivityLog = True
+                Dim told = CaptureConsole(Sub() HMIPSettings.ApplySettings())
+                ' The same proxy, now in the browsers instead of the service.
+                Assert.Contains("PCProxyLib: clear", told)
+                Assert.Contains("""127.0.0.11""", File.ReadAllText(m_prefs))
+                Assert.True(window.ActivityLog.Visible)
+                Assert.True(window.tmrChange.Enabled)
+                Assert.Equal(5 * 60000, window.tmrChange.Interval)
+                window.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TrialShowsItsTimeAndRegisterOpensTheKeyWindow()
+        OnUI(
+            Sub()
+                FreshProgram()
+                myAPI = New TestAPI(REAL_IP, demo:=True)
+                Dim window As New frmMain
+                window.Show()
+                Assert.True(window.cmdRegister.Visible)
+                Assert.StartsWith("Trial: 0 Days", window.lblDemo.Text)
+                Assert.False(window.cmbLocation.Enabled)
+                window.cmdRegister.PerformClick()
+                Dim keyWindow = Application.OpenForms.OfType(Of key)().Single()
+                keyWindow.Close()
+                ' The key window closed in the running program brings no loader.
+                Assert.Empty(Application.OpenForms.OfType(Of loader)())
                 window.Close()
             End Sub)
     End Sub
