@@ -66,6 +66,7 @@ Public Module Harness
         Dim said As New List(Of String)
         Dim pending As New Queue(Of Action(Of Form))(handlers)
         Dim handled As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
         Dim timer As New Windows.Forms.Timer With {.Interval = 150}
         AddHandler timer.Tick,
             Sub()
@@ -73,11 +74,19 @@ Public Module Harness
                     If open.Modal AndAlso open.Visible AndAlso Not handled.Contains(open) Then
                         handled.Add(open)
                         said.Add(WhatItSays(open))
-                        If pending.Count = 0 Then
-                            open.Close()
-                        Else
-                            pending.Dequeue()(open)
-                        End If
+                        Dim handler As Action(Of Form) = Sub(window) window.Close()
+                        If pending.Count > 0 Then handler = pending.Dequeue()
+                        ' Posted rather than run here, so that the timer goes on answering the windows the
+                        ' handler itself opens.
+                        open.BeginInvoke(New MethodInvoker(
+                            Sub()
+                                Try
+                                    handler(open)
+                                Catch ex As Exception
+                                    If failure Is Nothing Then failure = ex
+                                    open.Close()
+                                End Try
+                            End Sub))
                         Exit For
                     End If
                 Next
@@ -88,6 +97,7 @@ Public Module Harness
         Finally
             timer.Stop()
         End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Assert.True(pending.Count = 0, "Windows expected but not seen: " & pending.Count & "; seen: " & String.Join(" | ", said))
         Return said
     End Function
@@ -117,10 +127,7 @@ Public Module Harness
     Public Function Press(ByVal caption As String) As Action(Of Form)
         Return Sub(window)
                    Dim button As Button = FindButton(window, caption)
-                   If button Is Nothing Then
-                       window.Close()
-                       Throw New InvalidOperationException("No button " & caption & " on the window that said: " & WhatItSays(window))
-                   End If
+                   If button Is Nothing Then Throw New InvalidOperationException("No button " & caption & " on the window that said: " & WhatItSays(window))
                    button.PerformClick()
                End Sub
     End Function
