@@ -166,7 +166,9 @@ Partial Public Class frmSettings
     Private Sub cmdUnlock_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdUnlock.Click
         HMIPSettings.ShowAdvanced = True
         ' Swaps the locked advanced page for the full one. Add appends at the end, so Count - 1
-        ' selects the page just added.
+        ' selects the page just added. The focus leaves the page first: Mono's TabControl fails when
+        ' the page with the focused control is removed.
+        tabSettings.Focus()
         tabSettings.TabPages.Remove(advanceHideTab)
         tabSettings.TabPages.Add(advanceShowTab)
         tabSettings.SelectedIndex = tabSettings.TabPages.Count - 1
@@ -175,6 +177,7 @@ Partial Public Class frmSettings
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Reverse of cmdUnlock_Click: the locked page goes back at the end and is selected.
         HMIPSettings.ShowAdvanced = False
+        tabSettings.Focus()
         tabSettings.TabPages.Remove(advanceShowTab)
         tabSettings.TabPages.Add(advanceHideTab)
         tabSettings.SelectedIndex = tabSettings.TabPages.Count - 1

@@ -26,8 +26,11 @@ Public Class loader
     End Sub
 
     Private Sub loader_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-        Application.DoEvents()
+        ' The check runs once the window has been drawn.
+        Me.BeginInvoke(New MethodInvoker(AddressOf checkLicence))
+    End Sub
 
+    Private Sub checkLicence()
         If globals.appState = globals.ApplicationState.FIRST_RUN Then
             ' The key window was closed without a key: this machine's trial key, or a new one.
             If myAPI.ActiveTrialKey() <> AuthStatus.RESPONCE AndAlso myAPI.GetTrialKey() <> AuthStatus.AUTHORIZED Then

@@ -286,10 +286,13 @@ Public Class SettingsTests
                 Fresh()
                 InSettings(
                     Sub(settings)
+                        ' As a click does, the button takes the focus.
                         settings.tabSettings.SelectedTab = settings.advanceHideTab
+                        settings.cmdUnlock.Focus()
                         settings.cmdUnlock.PerformClick()
                         Assert.Same(settings.advanceShowTab, settings.tabSettings.SelectedTab)
                         Assert.True(Stored().ShowAdvanced)
+                        settings.LinkLabel1.Focus()
                         Dim click = GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                         click.Invoke(settings.LinkLabel1, {New LinkLabelLinkClickedEventArgs(settings.LinkLabel1.Links(0))})
                         Assert.Same(settings.advanceHideTab, settings.tabSettings.SelectedTab)
