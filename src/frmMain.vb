@@ -105,17 +105,21 @@ Public Class frmMain
         AppContext.setIcon("wait", 15)
 
         Dim proxy As ProxyServer = Nothing
-        Dim findError As New frmFindError
-        findError.lblMsg.Text = "WelroVel was unable to find an available IP address. Please try again in a few minutes."
+        Dim allDiscarded As Boolean = False
         Try
             proxy = leaseProxy(current)
         Catch ex As noMoreIPs
-            findError.lblAlert.Text = "Every available IP has been discarded. Settings lists the discarded IPs."
-            findError.lblAlert.Visible = True
+            allDiscarded = True
         End Try
 
         If proxy Is Nothing Then
             If m_proxy Is Nothing Then AppContext.setIcon() Else AppContext.setIcon("lock")
+            Dim findError As New frmFindError
+            findError.lblMsg.Text = "WelroVel was unable to find an available IP address. Please try again in a few minutes."
+            If allDiscarded Then
+                findError.lblAlert.Text = "Every available IP has been discarded. Settings lists the discarded IPs."
+                findError.lblAlert.Visible = True
+            End If
             findError.ShowDialog()
             Return
         End If
@@ -197,6 +201,7 @@ Public Class frmMain
             globals.forceLeg = True
             HMIPSettings.EnableLegacyMode = True
             ActivityLog.logEntry("The service could not hide your IP; legacy mode is now on", RtfColor.Red)
+            clearApplied()
             applyLegacy(proxy)
         End If
     End Sub
