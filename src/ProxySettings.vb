@@ -314,14 +314,11 @@ Public Class ProxySettings
     End Sub
 
     Private Function setFirefoxJS(Optional ByVal proxy As ProxyServer = Nothing) As Boolean
-        Dim proc As Process
         ' A running Firefox would not pick up a changed prefs.js, so False sends the caller to the
         ' launch path.
-        For Each proc In Process.GetProcesses
-            If proc.ProcessName = "firefox" Then
-                Return False
-            End If
-        Next
+        If Process.GetProcessesByName("firefox").Length > 0 Then
+            Return False
+        End If
 
         Try
             Dim folder As String

@@ -276,7 +276,7 @@ Public Class key
     ''' fills the fields, replacing anything already typed.
     ''' </summary>
     Private Sub key_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        If Clipboard.GetDataObject().GetDataPresent(DataFormats.Text) Then
+        If Clipboard.ContainsText() Then
             Dim s As String = CStr(Clipboard.GetDataObject().GetData(DataFormats.Text))
             Dim match As Text.RegularExpressions.Match
             ' Each group takes exactly four word characters, and any number of dashes may sit

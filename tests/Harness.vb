@@ -114,9 +114,21 @@ Public Module Harness
     ''' </summary>
     Public Sub TypeInto(ByVal box As Control, ByVal verb As String, ByVal keys As String)
         box.Focus()
-        Dim xdotool As Process = Process.Start(New ProcessStartInfo("xdotool", "windowfocus " & box.FindForm().Handle.ToInt64() & " " & verb & " --delay 30 " & keys) With {.UseShellExecute = False})
-        Assert.True(PumpUntil(Function() xdotool.HasExited))
-        ' The last key events may still be on their way.
+        Xdotool("windowfocus " & box.FindForm().Handle.ToInt64() & " " & verb & " --delay 30 " & keys)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the middle of target through the X server, at the place on the screen where it is drawn.
+    ''' </summary>
+    Public Sub ClickOn(ByVal target As Control)
+        Dim middle As Drawing.Point = target.PointToScreen(New Drawing.Point(target.Width \ 2, target.Height \ 2))
+        Xdotool("mousemove --sync " & middle.X & " " & middle.Y & " click 1")
+    End Sub
+
+    Private Sub Xdotool(ByVal arguments As String)
+        Dim running As Process = Process.Start(New ProcessStartInfo("xdotool", arguments) With {.UseShellExecute = False})
+        Assert.True(PumpUntil(Function() running.HasExited))
+        ' The last key or mouse events may still be on their way.
         Dim settle As Date = Date.Now.AddMilliseconds(300)
         PumpUntil(Function() Date.Now > settle)
     End Sub

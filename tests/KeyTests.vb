@@ -55,6 +55,35 @@ Public Class LicenceTests
     End Sub
 
     <Fact>
+    Public Sub ActivatedKeyWindowTakesTheKeyFromTheClipboard()
+        OnUI(
+            Sub()
+                FreshProgram()
+                Clipboard.Clear()
+                Dim window As New key
+                Dim activations As Integer = 0
+                AddHandler window.Activated, Sub() activations += 1
+                ' Activated by the window manager (the tests run with openbox), with nothing on the clipboard.
+                window.Show()
+                window.Activate()
+                Assert.True(PumpUntil(Function() activations = 1, 5), "No activation of the key window went through.")
+                Assert.Equal("", String.Concat(window.Part1.Text, window.Part2.Text, window.Part3.Text, window.Part4.Text, window.Part5.Text, window.Part6.Text))
+
+                ' Back from the receipt with the key copied, the window is activated again.
+                Clipboard.SetText("Your key: ABCD-EFGH-IJKL-MNOP-QRST-UVWX")
+                Dim receipt As New Form
+                receipt.Show()
+                receipt.Activate()
+                Assert.True(PumpUntil(Function() Form.ActiveForm Is receipt, 5))
+                window.Activate()
+                Assert.True(PumpUntil(Function() activations = 2, 5), "The key window was not activated again.")
+                Assert.Equal({"ABCD", "EFGH", "IJKL", "MNOP", "QRST", "UVWX"}, {window.Part1.Text, window.Part2.Text, window.Part3.Text, window.Part4.Text, window.Part5.Text, window.Part6.Text})
+                receipt.Close()
+                window.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LoaderIsRefusedATrialAndEndsTheProgram()
         OnUI(
             Sub()

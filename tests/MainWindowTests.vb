@@ -286,6 +286,33 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub MagnifierOpensTheExtendedLogAndItsCopyButtonTakesTheEntries()
+        OnUI(
+            Sub()
+                Dim window = OpenMain()
+                HMIPSettings.ShowActivityLog = True
+                HMIPSettings.ApplySettings()
+                window.cmdHide.PerformClick()
+                ClickOn(window.ActivityLog.PictureBox1)
+                Dim extended As frmLog = Nothing
+                Assert.True(PumpUntil(Function()
+                                          extended = Application.OpenForms.OfType(Of frmLog)().FirstOrDefault()
+                                          Return extended IsNot Nothing AndAlso extended.Visible
+                                      End Function, 5), "The magnifier's click opened no extended log.")
+                ' The same entries, line ends aside: the strip, the mirror and Mono's X clipboard differ in them.
+                Dim entries As Func(Of String, String) = Function(text) text.Replace(vbCr, "").TrimEnd(ControlChars.Lf)
+                Assert.Contains("IP changed to 127.0.0.11", extended.rtbLog.Text)
+                Assert.Equal(entries(window.ActivityLog.rtbLog.Text), entries(extended.rtbLog.Text))
+
+                Clipboard.Clear()
+                extended.PasteToolStripButton.PerformClick()
+                Assert.Equal(entries(extended.rtbLog.Text), entries(Clipboard.GetText()))
+                extended.Dispose()
+                window.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TrialShowsItsTimeAndRegisterOpensTheKeyWindow()
         OnUI(
             Sub()
