@@ -213,7 +213,7 @@ Public Class SortHelper
     ''' "Alpha", "Zeta", "Other".
     ''' </summary>
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
-        If x = "Other" Then Return 1
+        If x = "Other" Then Return If(y = "Other", 0, 1)
         If y = "Other" Then Return -1
         Return String.Compare(CStr(x), CStr(y))
     End Function

@@ -109,7 +109,7 @@ Public Class ControllerWrapper
                 controller.Clear()
             End If
         Catch ex As Exception
-
+            doReinstall()
         End Try
     End Sub
 

@@ -73,7 +73,7 @@ Public Class MyAppContext
                     ' The first frame is shown at once, and the thread continues from frame 2.
                     _ni.Icon = _res.GetIcon("tray_" & _icoName & "1")
                     _waitframe = 1
-                    If _aniThread Is Nothing Then          ' start the animation thread.
+                    If _aniThread Is Nothing OrElse Not _aniThread.IsAlive Then ' start the animation thread.
                         _aniThread = New System.Threading.Thread(AddressOf animateIcon)
                         _aniThread.Start()
                     End If

@@ -51,18 +51,19 @@ Public Class ProxySettings
 
         ''' <summary>
         ''' Writes the option id at offset 0 and, for flags, server and bypass only, the value at
-        ''' offset 4; other ids leave offset 4 zero.
+        ''' offset IntPtr.Size, where WinInet's union lies (4 in a 32-bit process, 8 in a 64-bit one);
+        ''' other ids leave it zero.
         ''' </summary>
         Public Function GetBytes() As Byte()
-            Dim buf(12) As Byte
+            Dim buf(IntPtr.Size + 8) As Byte
             BitConverter.GetBytes(Me.dwOption).CopyTo(buf, 0)
             Select Case dwOption
                 Case MyOptions.INTERNET_PER_CONN_FLAGS
-                    BitConverter.GetBytes(Me.dwValue).CopyTo(buf, 4)
+                    BitConverter.GetBytes(Me.dwValue).CopyTo(buf, IntPtr.Size)
                 Case MyOptions.INTERNET_PER_CONN_PROXY_BYPASS
-                    BitConverter.GetBytes(pszValue.ToInt32()).CopyTo(buf, 4)
+                    BitConverter.GetBytes(pszValue.ToInt64()).CopyTo(buf, IntPtr.Size)
                 Case MyOptions.INTERNET_PER_CONN_PROXY_SERVER
-                    BitConverter.GetBytes(pszValue.ToInt32()).CopyTo(buf, 4)
+                    BitConverter.GetBytes(pszValue.ToInt64()).CopyTo(buf, IntPtr.Size)
             End Select
             Return buf
         End Function
@@ -171,7 +172,7 @@ Public Class ProxySettings
                     RASENTRYNAME)
                 ' Entries lie back to back in the buffer, so each one starts structSize bytes
                 ' after the previous.
-                hook = New IntPtr(hook.ToInt32() + structSize)
+                hook = New IntPtr(hook.ToInt64() + structSize)
             Next i
             hook = Nothing
         End If
@@ -187,7 +188,7 @@ Public Class ProxySettings
     Public Function SetProxy(Optional ByVal fireFox As Boolean = False, Optional ByVal proxy As ProxyServer = Nothing, Optional ByVal ssl As Boolean = True) As Boolean
 
 
-        SetIEProxy(Nothing, proxy, ssl)
+        Dim fRet As Boolean = SetIEProxy(Nothing, proxy, ssl)
         Try
             ' If EnumEntries returns Nothing, hook.Length throws and the empty Catch skips the
             ' dial-up loop. A Win32Exception is skipped the same way.
@@ -202,7 +203,7 @@ Public Class ProxySettings
         If fireFox Then
             setFirefox(proxy, ssl)
         End If
-
+        Return fRet
 
     End Function
 
@@ -217,7 +218,9 @@ Public Class ProxySettings
 
         Dim opts(3) As INTERNET_PER_CONN_OPTION
         Dim size As Integer
-        size = Marshal.SizeOf(opts(0))
+        ' WinInet's record: the id, then a union of a number, a pointer and a FILETIME, aligned as
+        ' a pointer: 12 bytes in a 32-bit process, 16 in a 64-bit one.
+        size = IntPtr.Size + 8
 
         Options.dwSize = dwSize
         ' An empty or missing name selects the LAN settings rather than a named connection.
@@ -268,8 +271,8 @@ Public Class ProxySettings
 
         End If
 
-        ' Three 12-byte records are packed at offsets 0, size and 2*size, so 36 bytes are copied
-        ' to buf.
+        ' Three records are packed at offsets 0, size and 2*size, so 3*size bytes are copied to
+        ' buf.
         Dim bytes(3 * size) As Byte
 
         opts(0).GetBytes.CopyTo(bytes, 0)
@@ -299,6 +302,7 @@ Public Class ProxySettings
         Marshal.FreeHGlobal(opts(1).pszValue)
 
         Marshal.FreeHGlobal(opts(2).pszValue)
+        Marshal.FreeHGlobal(Options.pszConnection)
         Marshal.FreeCoTaskMem(buf)
         Return fRet
     End Function
@@ -397,7 +401,7 @@ Public Class ProxySettings
         ElseIf ssl Then
             str = "function FindProxyForURL(url, host){ return 'PROXY " & proxy.ProxyString & "'; }"
         Else
-            str = "function FindProxyForURL(url, host){ if (url.substring(0, 5) == 'http:' || url.substring(0, 4) == 'ftp:' || url.substring(0, 7) == 'gopher:') return ""PROXY '" & proxy.ProxyString & "'""; else return ""DIRECT""; }"
+            str = "function FindProxyForURL(url, host){ if (url.substring(0, 5) == 'http:' || url.substring(0, 4) == 'ftp:' || url.substring(0, 7) == 'gopher:') return ""PROXY " & proxy.ProxyString & """; else return ""DIRECT""; }"
         End If
         Dim filename As String = FilePath() & "opset.pac"
         Try

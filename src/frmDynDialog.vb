@@ -129,8 +129,7 @@ Public Class frmDynDialog
                     Dim style As New htmlStyle
                     style.parseElement(div)
                     ' 36 is the height of Panel1, the button strip docked at the bottom.
-                    Me.Height = style.Height + 36
-                    Me.Width = style.Width
+                    Me.ClientSize = New Size(style.Width, style.Height + 36)
                     Panel1.Width = style.Width
                     WebBrowser1.Height = style.Height
                     WebBrowser1.Width = style.Width

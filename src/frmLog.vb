@@ -3,7 +3,9 @@ Option Strict On
 Public Class frmLog
 
     Private Sub frmLog_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Hide instead of closing so the form and its log survive to be shown again.
+        ' A user's close hides the form instead, so it and its log survive to be shown again. Any
+        ' other reason, such as Windows shutting down, closes it.
+        If e.CloseReason <> CloseReason.UserClosing Then Return
         e.Cancel = True
         Visible = False
     End Sub

@@ -98,14 +98,17 @@ Partial Public Class frmSettings
         If updatingSettings Then Return
 
         ' Unless WarnPremium is set, turning premium on while the open network radio is checked
-        ' needs confirmation. Cancel unchecks the box, which raises this handler again.
+        ' needs confirmation. Cancel unchecks the box with the flag raised, so this handler doesn't
+        ' run again for it and the open network stays chosen.
         If rdoOpen.Checked And chkPremium.Checked And local.HMIPSettings.WarnPremium = False Then
             Dim frm As New frmOpenNetPremiumWarn()
             Dim ans As DialogResult
             ans = frm.ShowDialog()
 
             If ans = DialogResult.Cancel Then
+                updatingSettings = True
                 sender.checked = False
+                updatingSettings = False
                 Return
             End If
         End If

@@ -156,16 +156,31 @@ Public Module Harness
     ''' <summary>
     ''' What Sub Main sets up, over settings that start empty.
     ''' </summary>
+    Private Declare Function dup Lib "libc" (ByVal fd As Integer) As Integer
+    Private Declare Function dup2 Lib "libc" (ByVal fd As Integer, ByVal fd2 As Integer) As Integer
+    Private Declare Function close Lib "libc" (ByVal fd As Integer) As Integer
+
     Public Function CaptureConsole(ByVal action As Action) As String
         Dim original As IO.TextWriter = Console.Out
         Dim captured As New IO.StringWriter()
+        ' The stand-in written in C (wininet) prints to the process's own standard output, which
+        ' goes to a file meanwhile.
+        Dim native As String = IO.Path.GetTempFileName()
+        Dim standardOutput As Integer = dup(1)
+        Using file As New IO.FileStream(native, IO.FileMode.Create)
+            dup2(CInt(file.SafeFileHandle.DangerousGetHandle()), 1)
+        End Using
         Console.SetOut(captured)
         Try
             action()
         Finally
             Console.SetOut(original)
+            dup2(standardOutput, 1)
+            close(standardOutput)
         End Try
-        Return captured.ToString()
+        Dim told As String = captured.ToString() & IO.File.ReadAllText(native)
+        IO.File.Delete(native)
+        Return told
     End Function
 
     Public Sub FreshProgram()

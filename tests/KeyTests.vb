@@ -69,13 +69,13 @@ Public Class LicenceTests
                 Assert.True(PumpUntil(Function() activations = 1, 5), "No activation of the key window went through.")
                 Assert.Equal("", String.Concat(window.Part1.Text, window.Part2.Text, window.Part3.Text, window.Part4.Text, window.Part5.Text, window.Part6.Text))
 
-                ' Back from the receipt with the key copied, the window is activated again.
+                ' Back from the receipt with the key copied, a click on the window activates it again.
                 Clipboard.SetText("Your key: ABCD-EFGH-IJKL-MNOP-QRST-UVWX")
-                Dim receipt As New Form
+                Dim receipt As New Form With {.StartPosition = FormStartPosition.Manual, .Bounds = New Drawing.Rectangle(0, 0, 200, 100)}
                 receipt.Show()
                 receipt.Activate()
                 Assert.True(PumpUntil(Function() Form.ActiveForm Is receipt, 5))
-                window.Activate()
+                ClickOn(window.lblTopInstructions)
                 Assert.True(PumpUntil(Function() activations = 2, 5), "The key window was not activated again.")
                 Assert.Equal({"ABCD", "EFGH", "IJKL", "MNOP", "QRST", "UVWX"}, {window.Part1.Text, window.Part2.Text, window.Part3.Text, window.Part4.Text, window.Part5.Text, window.Part6.Text})
                 receipt.Close()

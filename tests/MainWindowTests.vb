@@ -66,14 +66,17 @@ Public Class MainWindowTests
                 HMIPSettings.EnableLegacyMode = True
                 Dim told = CaptureConsole(Sub() window.cmdHide.PerformClick())
                 Assert.DoesNotContain("tblCurProxy", told)
+                ' Only http, ftp and gopher go through a proxy that isn't offered for SSL.
+                Assert.Contains("wininet: LAN flags=3 server=http=127.0.0.11:3128;ftp=127.0.0.11:3128;gopher=127.0.0.11:3128;" & vbLf, told)
                 Dim prefs As String = File.ReadAllText(m_prefs)
                 Assert.Contains("user_pref(""network.proxy.http"",  ""127.0.0.11"");", prefs)
                 Assert.Contains("user_pref(""network.proxy.http_port"", 3128);", prefs)
                 Assert.Contains("user_pref(""network.proxy.type"", 1);", prefs)
                 Assert.DoesNotContain("user_pref(""network.proxy.type"", 0);", prefs)
-                Assert.Contains("127.0.0.11:3128", OperaScript())
+                Assert.Contains("return ""PROXY 127.0.0.11:3128"";", OperaScript())
 
-                window.cmdHide.PerformClick()
+                told = CaptureConsole(Sub() window.cmdHide.PerformClick())
+                Assert.Contains("wininet: LAN flags=1 server=" & vbLf, told)
                 Assert.Equal("Your IP is not hidden", window.lblStatus.Text)
                 Assert.Equal(REAL_IP, window.lblIP.Text)
                 prefs = File.ReadAllText(m_prefs)
@@ -307,6 +310,13 @@ Public Class MainWindowTests
                 Clipboard.Clear()
                 extended.PasteToolStripButton.PerformClick()
                 Assert.Equal(entries(extended.rtbLog.Text), entries(Clipboard.GetText()))
+
+                ' Closed by the user it only hides; closed as Windows shuts down, it lets go.
+                extended.Close()
+                Assert.False(extended.IsDisposed Or extended.Visible)
+                Dim shutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+                GetType(Form).GetMethod("OnFormClosing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(extended, {shutdown})
+                Assert.False(shutdown.Cancel)
                 extended.Dispose()
                 window.Close()
             End Sub)

@@ -83,9 +83,11 @@ Public Class SettingsTests
                         settings.rdoOpen.Checked = True
                         Assert.True(settings.rdoOpen.Checked)
                         settings.cmdApply.PerformClick()
-                        ' Premium while Open-Network is on asks too; cancelled, it stays off.
+                        ' Premium while Open-Network is on asks too; cancelled, it stays off and the
+                        ' open network stays chosen.
                         settings.chkPremium.Checked = True
                         Assert.False(settings.chkPremium.Checked)
+                        Assert.True(settings.rdoOpen.Checked)
                         settings.cmdCancel.PerformClick()
                     End Sub,
                     Press("Cancel"),
