@@ -18,12 +18,12 @@ Public Class LicenceTests
                 TypeInto(window.Part3, "type", "IJKL")
                 TypeInto(window.Part4, "type", "MNOP")
                 TypeInto(window.Part5, "type", "QRST")
-                TypeInto(window.Part6, "type", "UVWX")
-                ' One part still empty: Verify stays off.
-                Assert.False(window.cmdVer.Enabled)
                 ' Lower case is typed as upper case.
                 TypeInto(window.Part1, "type", "abcd")
                 Assert.Equal("ABCD", window.Part1.Text)
+                ' One part still empty: Verify stays off.
+                Assert.False(window.cmdVer.Enabled)
+                TypeInto(window.Part6, "type", "UVWX")
                 Assert.True(window.cmdVer.Enabled)
 
                 Dim said = Answering(Sub() window.cmdVer.PerformClick(), Press("OK"))
@@ -75,8 +75,9 @@ Public Class LicenceTests
                 receipt.Show()
                 receipt.Activate()
                 Assert.True(PumpUntil(Function() Form.ActiveForm Is receipt, 5))
+                Dim seen As Integer = activations
                 ClickOn(window.lblTopInstructions)
-                Assert.True(PumpUntil(Function() activations = 2, 5), "The key window was not activated again.")
+                Assert.True(PumpUntil(Function() activations > seen, 5), "The key window was not activated again.")
                 Assert.Equal({"ABCD", "EFGH", "IJKL", "MNOP", "QRST", "UVWX"}, {window.Part1.Text, window.Part2.Text, window.Part3.Text, window.Part4.Text, window.Part5.Text, window.Part6.Text})
                 receipt.Close()
                 window.Close()
