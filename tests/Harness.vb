@@ -153,13 +153,13 @@ Public Module Harness
         Return Nothing
     End Function
 
-    ''' <summary>
-    ''' What Sub Main sets up, over settings that start empty.
-    ''' </summary>
     Private Declare Function dup Lib "libc" (ByVal fd As Integer) As Integer
     Private Declare Function dup2 Lib "libc" (ByVal fd As Integer, ByVal fd2 As Integer) As Integer
     Private Declare Function close Lib "libc" (ByVal fd As Integer) As Integer
 
+    ''' <summary>
+    ''' What the program and its stand-ins print while action runs.
+    ''' </summary>
     Public Function CaptureConsole(ByVal action As Action) As String
         Dim original As IO.TextWriter = Console.Out
         Dim captured As New IO.StringWriter()
@@ -183,6 +183,9 @@ Public Module Harness
         Return told
     End Function
 
+    ''' <summary>
+    ''' What Sub Main sets up, over settings that start empty.
+    ''' </summary>
     Public Sub FreshProgram()
         ' The settings start empty: test.runsettings gives the tests a home, and so a registry, of their own.
         Assert.Equal("/tmp/welrovel-tests-home", Environment.GetEnvironmentVariable("HOME"))
