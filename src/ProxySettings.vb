@@ -159,7 +159,8 @@ Public Class ProxySettings
             i = RasEnumEntries(Nothing, Nothing, entryBufferHook, _
                 bufferSize, numberOfEntries)
         ElseIf i <> 0 Then
-            Throw New Win32Exception(GetLastError())
+            Marshal.FreeHGlobal(entryBufferHook)
+            Throw New Win32Exception(i)
         End If
         ' After ERROR_BUFFER_TOO_SMALL, i holds the second call's result, so entries are read only
         ' if that call succeeded.

@@ -319,6 +319,7 @@ Partial Public Class frmSettings
             Catch exc As Exception
             End Try
         End If
+        dd.Dispose()
     End Sub
     Private Sub cmdApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdApply.Click
         doApply()
