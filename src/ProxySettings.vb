@@ -50,12 +50,18 @@ Public Class ProxySettings
         <FieldOffset(4)> Public ftValue As IntPtr
 
         ''' <summary>
+        ''' WinInet's record: the id, then a union of a number, a pointer and a FILETIME, aligned as
+        ''' a pointer: 12 bytes in a 32-bit process, 16 in a 64-bit one.
+        ''' </summary>
+        Public Shared ReadOnly RecordSize As Integer = IntPtr.Size + 8
+
+        ''' <summary>
         ''' Writes the option id at offset 0 and, for flags, server and bypass only, the value at
         ''' offset IntPtr.Size, where WinInet's union lies (4 in a 32-bit process, 8 in a 64-bit one);
         ''' other ids leave it zero.
         ''' </summary>
         Public Function GetBytes() As Byte()
-            Dim buf(IntPtr.Size + 8) As Byte
+            Dim buf(RecordSize) As Byte
             BitConverter.GetBytes(Me.dwOption).CopyTo(buf, 0)
             Select Case dwOption
                 Case MyOptions.INTERNET_PER_CONN_FLAGS
@@ -219,9 +225,7 @@ Public Class ProxySettings
 
         Dim opts(3) As INTERNET_PER_CONN_OPTION
         Dim size As Integer
-        ' WinInet's record: the id, then a union of a number, a pointer and a FILETIME, aligned as
-        ' a pointer: 12 bytes in a 32-bit process, 16 in a 64-bit one.
-        size = IntPtr.Size + 8
+        size = INTERNET_PER_CONN_OPTION.RecordSize
 
         Options.dwSize = dwSize
         ' An empty or missing name selects the LAN settings rather than a named connection.
