@@ -114,7 +114,7 @@ Public Module Harness
     ''' </summary>
     Public Sub TypeInto(ByVal box As Control, ByVal verb As String, ByVal keys As String)
         box.Focus()
-        Xdotool("windowfocus " & box.FindForm().Handle.ToInt64() & " " & verb & " --delay 30 " & keys)
+        Xdotool("windowfocus --sync " & box.FindForm().Handle.ToInt64() & " " & verb & " --delay 30 " & keys)
     End Sub
 
     ''' <summary>
