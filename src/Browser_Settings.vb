@@ -1,6 +1,5 @@
 Option Explicit On
 Imports ptBtn
-Imports ptCombo
 Partial Public Class frmSettings
     Inherits System.Windows.Forms.Form
 

@@ -1,5 +1,5 @@
-Imports ptBtn, trtbwrap, PTcmbloc, ptgrp
-Imports PTsck, Microsoft.Win32
+Imports ptBtn, trtbwrap
+Imports Microsoft.Win32
 Imports System.Security.Cryptography
 Imports System.Math
 Imports System.Runtime.InteropServices

@@ -1,6 +1,5 @@
 Imports System.Security.Cryptography
 Imports Microsoft.Win32
-Imports PTsck
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmSettings
