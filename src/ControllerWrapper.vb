@@ -232,11 +232,11 @@ Public Class ControllerWrapper
 
                 Dim cont = controller.GetContainer(PCProxyLib._Container.cntFilters)
 
-                Dim one = cont.GetTable("filter")
+                Dim filterTable = cont.GetTable("filter")
 
                 ' The filter table is committed before its container.
-                one.AddStringIdx(field, value)
-                one.Commit()
+                filterTable.AddStringIdx(field, value)
+                filterTable.Commit()
 
                 cont.Commit()
 

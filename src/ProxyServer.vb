@@ -122,11 +122,11 @@ Public Class ProxyServer
         Dim strTestTo As String = "http://www.proxycheck.example/xprox.cgi?quick=1&ip=" & myAPI.PublicIP
         Dim data As String
         Dim reader As System.IO.StreamReader
-        Dim elitematch As Match
         Dim testmatch As Match
+        Dim elitematch As Match
         Dim apparentmatch As Match
-        Dim elitereg As New Regex("HMIP Elite Proxy Test")
-        Dim regex2 As New Regex("ELITE: +YES")
+        Dim testreg As New Regex("HMIP Elite Proxy Test")
+        Dim elitereg As New Regex("ELITE: +YES")
         Dim apparentreg As New Regex("REMOTE_ADDR: +(.*?)\<BR\>", RegexOptions.Multiline)
 
         Try
@@ -140,11 +140,11 @@ Public Class ProxyServer
             data = reader.ReadToEnd
             reader.Close()
 
-            elitematch = elitereg.Match(data)
+            testmatch = testreg.Match(data)
 
-            If elitematch.Success Then
-                testmatch = regex2.Match(data)
-                If testmatch.Success Then
+            If testmatch.Success Then
+                elitematch = elitereg.Match(data)
+                If elitematch.Success Then
                     apparentmatch = apparentreg.Match(data)
 
                     If apparentmatch.Success Then
@@ -177,10 +177,10 @@ Public Class ProxyServer
         Dim strTestTo As String = "http://www.proxycheck.example/xprox.cgi?quick=1&ip=" & myAPI.PublicIP
         Dim data As String
         Dim reader As System.IO.StreamReader
-        Dim elitematch As Match
         Dim testmatch As Match
-        Dim elitereg As New Regex("HMIP Elite Proxy Test")
-        Dim regex2 As New Regex("ELITE: +YES")
+        Dim elitematch As Match
+        Dim testreg As New Regex("HMIP Elite Proxy Test")
+        Dim elitereg As New Regex("ELITE: +YES")
 
         Try
 
@@ -193,11 +193,11 @@ Public Class ProxyServer
             data = reader.ReadToEnd
             reader.Close()
 
-            elitematch = elitereg.Match(data)
+            testmatch = testreg.Match(data)
 
-            If elitematch.Success Then
-                testmatch = regex2.Match(data)
-                If testmatch.Success Then
+            If testmatch.Success Then
+                elitematch = elitereg.Match(data)
+                If elitematch.Success Then
 
                     Return True
                 End If
@@ -226,7 +226,7 @@ Public Class ProxyServer
         Dim data As String
         Dim reader As System.IO.StreamReader
         Dim match As Match
-        Dim regex1 As New Regex("IP: +(.*?)$", RegexOptions.Multiline)
+        Dim ipreg As New Regex("IP: +(.*?)$", RegexOptions.Multiline)
 
         Try
 
@@ -238,7 +238,7 @@ Public Class ProxyServer
             data = reader.ReadToEnd
             reader.Close()
 
-            match = regex1.Match(data)
+            match = ipreg.Match(data)
 
             If match.Success Then
                 m_apparent = match.Groups(1).Value

@@ -197,12 +197,12 @@ Public Class ProxySettings
 
         Dim fRet As Boolean = SetIEProxy(Nothing, proxy, ssl)
         Try
-            ' If EnumEntries returns Nothing, hook.Length throws and the empty Catch skips the
+            ' If EnumEntries returns Nothing, entries.Length throws and the empty Catch skips the
             ' dial-up loop. A Win32Exception is skipped the same way.
-            Dim hook() = EnumEntries()
+            Dim entries() = EnumEntries()
 
-            For i = 0 To hook.Length - 1
-                SetIEProxy(hook(i).szEntryName, proxy, ssl)
+            For i = 0 To entries.Length - 1
+                SetIEProxy(entries(i).szEntryName, proxy, ssl)
             Next
         Catch
 

@@ -21,11 +21,11 @@ Public Class badkey
 
 #End Region
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChange.Click
+    Private Sub cmdChange_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdChange.Click
         AppContext.SwitchTo(New key, False)
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReact.Click
+    Private Sub cmdReact_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReact.Click
         ' Dropping TopMost lets the browser opened next come in front of this dialog. The
         ' application exits whether or not the browser started.
         Me.TopMost = False

@@ -119,8 +119,8 @@ Public Class frmDynDialog
         'Apply style
         Dim divs As HtmlElementCollection = WebBrowser1.Document.GetElementsByTagName("div")
         Dim width As Integer = 586
-        Dim xpos1 As Integer = 18
-        Dim xpos2 As Integer = 18
+        Dim rightOffset As Integer = 18
+        Dim leftX As Integer = 18
         ' Buttons that come before the "dialog" div are placed using the default width of 586.
         For Each div As HtmlElement In divs
             ' An exception, such as a style without "px", skips only this div.
@@ -141,8 +141,8 @@ Public Class frmDynDialog
                     Dim x As Integer
                     Select Case style.Align
                         Case htmlStyle.Alignment.LEFT
-                            x = xpos2
-                            xpos2 += style.Width + 10
+                            x = leftX
+                            leftX += style.Width + 10
                         Case htmlStyle.Alignment.CENTER
                             ' Width 586 and an 80-pixel button give x = 253. Centered buttons move
                             ' neither margin, so two of them would overlap.
@@ -151,8 +151,8 @@ Public Class frmDynDialog
                             ' Right-aligned buttons stack leftward from an 18-pixel margin with
                             ' 10-pixel gaps. Width 586 and 80-pixel buttons give x = 488, then
                             ' 398.
-                            x = width - style.Width - xpos1
-                            xpos1 += style.Width + 10
+                            x = width - style.Width - rightOffset
+                            rightOffset += style.Width + 10
                     End Select
                     Dim btn As New ptBtn.ptBtn
                     Panel1.Controls.Add(btn)

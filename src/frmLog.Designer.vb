@@ -22,7 +22,7 @@ Partial Class frmLog
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmLog))
         Me.rtbLog = New trtbwrap.BetterRichTextBox
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
-        Me.PasteToolStripButton = New System.Windows.Forms.ToolStripButton
+        Me.CopyToolStripButton = New System.Windows.Forms.ToolStripButton
         Me.ToolStripContainer1 = New System.Windows.Forms.ToolStripContainer
         Me.ToolStrip1.SuspendLayout()
         Me.ToolStripContainer1.ContentPanel.SuspendLayout()
@@ -50,7 +50,7 @@ Partial Class frmLog
         Me.ToolStrip1.AllowMerge = False
         Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.None
         Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PasteToolStripButton})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyToolStripButton})
         Me.ToolStrip1.LayoutStyle = System.Windows.Forms.ToolStripLayoutStyle.HorizontalStackWithOverflow
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
@@ -60,14 +60,14 @@ Partial Class frmLog
         Me.ToolStrip1.TabIndex = 82
         Me.ToolStrip1.Text = "ToolStrip1"
         '
-        'PasteToolStripButton
+        'CopyToolStripButton
         '
-        Me.PasteToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.PasteToolStripButton.Image = CType(resources.GetObject("PasteToolStripButton.Image"), System.Drawing.Image)
-        Me.PasteToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.PasteToolStripButton.Name = "PasteToolStripButton"
-        Me.PasteToolStripButton.Size = New System.Drawing.Size(23, 22)
-        Me.PasteToolStripButton.Text = "&Copy to Clipboard"
+        Me.CopyToolStripButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.CopyToolStripButton.Image = CType(resources.GetObject("CopyToolStripButton.Image"), System.Drawing.Image)
+        Me.CopyToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CopyToolStripButton.Name = "CopyToolStripButton"
+        Me.CopyToolStripButton.Size = New System.Drawing.Size(23, 22)
+        Me.CopyToolStripButton.Text = "&Copy to Clipboard"
         '
         'ToolStripContainer1
         '
@@ -114,6 +114,6 @@ Partial Class frmLog
     End Sub
     Friend WithEvents rtbLog As trtbwrap.BetterRichTextBox
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
-    Friend WithEvents PasteToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CopyToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripContainer1 As System.Windows.Forms.ToolStripContainer
 End Class

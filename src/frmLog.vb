@@ -22,7 +22,7 @@ Public Class frmLog
 
     End Sub
 
-    Private Sub PasteToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PasteToolStripButton.Click
+    Private Sub PasteToolStripButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CopyToolStripButton.Click
         Dim data As DataObject = New DataObject()
         Dim alltext As String = rtbLog.Text
         ' The box ends lines with LF alone; CR LF keeps the line breaks when pasted into Windows

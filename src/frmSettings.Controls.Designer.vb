@@ -38,7 +38,7 @@ Partial Class frmSettings
     Friend WithEvents rdoStandard As System.Windows.Forms.RadioButton
     Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
     Friend WithEvents Label14 As System.Windows.Forms.Label
-    Friend WithEvents FsButton1 As ptBtn.ptBtn
+    Friend WithEvents cmdRemoveDiscarded As ptBtn.ptBtn
     Friend WithEvents lstDiscard As System.Windows.Forms.ListBox
     Friend WithEvents Label17 As System.Windows.Forms.Label
     Friend WithEvents txtAdd As System.Windows.Forms.TextBox

@@ -13,7 +13,7 @@ Partial Class frmSettings
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.Label9 = New System.Windows.Forms.Label
         Me.Label14 = New System.Windows.Forms.Label
-        Me.FsButton1 = New ptBtn.ptBtn
+        Me.cmdRemoveDiscarded = New ptBtn.ptBtn
         Me.lstDiscard = New System.Windows.Forms.ListBox
         Me.GroupBox9 = New System.Windows.Forms.GroupBox
         Me.rdoPremium = New System.Windows.Forms.RadioButton
@@ -166,7 +166,7 @@ Partial Class frmSettings
         '
         Me.GroupBox1.Controls.Add(Me.Label9)
         Me.GroupBox1.Controls.Add(Me.Label14)
-        Me.GroupBox1.Controls.Add(Me.FsButton1)
+        Me.GroupBox1.Controls.Add(Me.cmdRemoveDiscarded)
         Me.GroupBox1.Controls.Add(Me.lstDiscard)
         Me.GroupBox1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GroupBox1.ForeColor = System.Drawing.Color.Navy
@@ -197,17 +197,17 @@ Partial Class frmSettings
         Me.Label14.TabIndex = 3
         Me.Label14.Text = "The IP addresses listed below will not be used as your fake IP address. "
         '
-        'FsButton1
+        'cmdRemoveDiscarded
         '
-        Me.FsButton1.ButtonTheme = ptBtn.ptBtn.Themes.Vista
-        Me.FsButton1.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.FsButton1.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.FsButton1.Location = New System.Drawing.Point(251, 106)
-        Me.FsButton1.Name = "FsButton1"
-        Me.FsButton1.Size = New System.Drawing.Size(85, 23)
-        Me.FsButton1.TabIndex = 45
-        Me.FsButton1.Text = "Remove"
-        Me.FsButton1.ThemeColor = System.Drawing.Color.Empty
+        Me.cmdRemoveDiscarded.ButtonTheme = ptBtn.ptBtn.Themes.Vista
+        Me.cmdRemoveDiscarded.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdRemoveDiscarded.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.cmdRemoveDiscarded.Location = New System.Drawing.Point(251, 106)
+        Me.cmdRemoveDiscarded.Name = "cmdRemoveDiscarded"
+        Me.cmdRemoveDiscarded.Size = New System.Drawing.Size(85, 23)
+        Me.cmdRemoveDiscarded.TabIndex = 45
+        Me.cmdRemoveDiscarded.Text = "Remove"
+        Me.cmdRemoveDiscarded.ThemeColor = System.Drawing.Color.Empty
         '
         'lstDiscard
         '

@@ -305,12 +305,12 @@ Partial Public Class frmSettings
     End Sub
 
     Private Sub updateRadios()
-        Dim ude As Boolean
+        Dim wasUpdating As Boolean
 
         ' Saves the caller's flag instead of assuming it was False, so a call made while the flag
         ' is already set leaves it set on exit. Every control change below is made with the flag
         ' on, so the other handlers neither mark the form dirty nor show their warnings.
-        ude = updatingSettings
+        wasUpdating = updatingSettings
         updatingSettings = True
 
         ' The field method decides which network radio is checked: 4 open network, 3 premium, 2
@@ -393,7 +393,7 @@ Partial Public Class frmSettings
             End If
         End If
 
-        updatingSettings = ude
+        updatingSettings = wasUpdating
     End Sub
 
     Private Sub rdoStandard_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoStandard.CheckedChanged
@@ -452,7 +452,7 @@ Partial Public Class frmSettings
         txtAdd.Text = ""
     End Sub
 
-    Private Sub FsButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FsButton1.Click
+    Private Sub FsButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRemoveDiscarded.Click
         ' Returns early when nothing is selected, so the form is not marked dirty.
         If lstDiscard.SelectedItem Is Nothing Then Return
 

@@ -286,10 +286,10 @@ Public Class LocationList
         Dim sl As SubLocation
         Dim lc As Country
         Dim ChangeDetect As Boolean
-        Dim slt As New Hashtable
-        Dim lst As Hashtable
+        Dim subLocationsByCountry As New Hashtable
+        Dim oldSubLocations As Hashtable
 
-        Dim tmp As Hashtable
+        Dim oldCountries As Hashtable
 
         Dim tmpList As ArrayList
         Dim newList As ArrayList
@@ -302,8 +302,8 @@ Public Class LocationList
 
         ' Copies of the old keys are taken before clearing, because the change check at the end
         ' compares against them.
-        tmp = CType(m_country.Clone(), Hashtable)
-        lst = CType(m_subloc.Clone(), Hashtable)
+        oldCountries = CType(m_country.Clone(), Hashtable)
+        oldSubLocations = CType(m_subloc.Clone(), Hashtable)
         m_country.Clear()
         m_subloc.Clear()
 
@@ -312,7 +312,7 @@ Public Class LocationList
             tmpArray = strLine.Split(";")
 
             If m_country.ContainsKey(tmpArray(0).ToLower) Then
-                tmpList = CType(slt(tmpArray(0).ToLower), ArrayList)
+                tmpList = CType(subLocationsByCountry(tmpArray(0).ToLower), ArrayList)
                 tmpList.Add(New SubLocation(tmpArray(0).ToLower & "." & tmpArray(1).ToLower, tmpArray(2), tmpArray(3)))
 
                 ' A country stays Gold only while every one of its records has gold = 1. One non-1
@@ -329,13 +329,13 @@ Public Class LocationList
                 tmpSubLoc = New ArrayList
 
                 tmpSubLoc.Add(New SubLocation(tmpArray(0).ToLower & "." & tmpArray(1).ToLower, tmpArray(2), tmpArray(3)))
-                slt.Add(tmpArray(0).ToLower, tmpSubLoc)
+                subLocationsByCountry.Add(tmpArray(0).ToLower, tmpSubLoc)
 
             End If
 
         Next
 
-        For Each newList In slt.Values
+        For Each newList In subLocationsByCountry.Values
             ' Sub-locations are published only for countries with two or more records. A
             ' single-record country offers just the country itself.
             If newList.Count > 1 Then
@@ -349,24 +349,24 @@ Public Class LocationList
         ChangeDetect = False
 
         For Each lc In m_country.Values
-            If Not tmp.ContainsKey(lc.CountryCode.ToLower) Then
+            If Not oldCountries.ContainsKey(lc.CountryCode.ToLower) Then
                 ChangeDetect = True
             End If
         Next
 
-        For Each lc In tmp.Values
+        For Each lc In oldCountries.Values
             If Not m_country.ContainsKey(lc.CountryCode.ToLower) Then
                 ChangeDetect = True
             End If
         Next
 
         For Each sl In m_subloc.Values
-            If Not lst.ContainsKey(sl.CountryCode.ToLower) Then
+            If Not oldSubLocations.ContainsKey(sl.CountryCode.ToLower) Then
                 ChangeDetect = True
             End If
         Next
 
-        For Each sl In lst.Values
+        For Each sl In oldSubLocations.Values
             If Not m_subloc.ContainsKey(sl.CountryCode.ToLower) Then
                 ChangeDetect = True
             End If

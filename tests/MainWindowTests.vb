@@ -308,7 +308,7 @@ Public Class MainWindowTests
                 Assert.Equal(entries(window.ActivityLog.rtbLog.Text), entries(extended.rtbLog.Text))
 
                 Clipboard.Clear()
-                extended.PasteToolStripButton.PerformClick()
+                extended.CopyToolStripButton.PerformClick()
                 Assert.Equal(entries(extended.rtbLog.Text), entries(Clipboard.GetText()))
 
                 ' Closed by the user it only hides; closed as Windows shuts down, it lets go.

@@ -225,7 +225,7 @@ Public Class SettingsTests
                 InSettings(
                     Sub(settings)
                         settings.lstDiscard.SelectedItem = "127.0.0.11:3128"
-                        settings.FsButton1.PerformClick()
+                        settings.cmdRemoveDiscarded.PerformClick()
                         settings.cmdOk.PerformClick()
                     End Sub)
                 Assert.Equal({"127.0.0.12:3128"}, Stored().DiscardedIPList.listIPS())
