@@ -243,20 +243,19 @@ Public Class ProxySettings
         opts(0).dwOption = MyOptions.INTERNET_PER_CONN_FLAGS
 
         'set the Server name and Port parameter 
-        opts(1).dwOption = 2
-        opts(2).dwOption = 3
+        opts(1).dwOption = MyOptions.INTERNET_PER_CONN_PROXY_SERVER
+        opts(2).dwOption = MyOptions.INTERNET_PER_CONN_PROXY_BYPASS
         If proxy Is Nothing Then
 
-            ' 1 is PROXY_TYPE_DIRECT, so with no proxy the server and bypass pointers stay zero.
-            opts(0).dwValue = 1
+            ' With no proxy the connection goes direct, and the server and bypass pointers stay zero.
+            opts(0).dwValue = MyOptions.PROXY_TYPE_DIRECT
             opts(1).pszValue = Nothing
             opts(2).pszValue = Nothing
 
         Else
 
-            ' 3 is direct Or proxy: the proxy is used, and the bypass list below still goes
-            ' direct.
-            opts(0).dwValue = 3
+            ' Direct Or proxy: the proxy is used, and the bypass list below still goes direct.
+            opts(0).dwValue = MyOptions.PROXY_TYPE_DIRECT Or MyOptions.PROXY_TYPE_PROXY
             Dim server As String = ""
             ' With ssl, one server string covers every protocol. Otherwise only http, ftp and
             ' gopher are listed, e.g. "http=X;ftp=X;gopher=X;", and WinInet sends unlisted

@@ -196,11 +196,11 @@ Partial Public Class frmSettings
 
         ' Open proxies take precedence over premium when both settings are on.
         If HMIPSettings.UseOpenProxies Then
-            method = 4
+            method = OPEN_NETWORK
         ElseIf HMIPSettings.PremiumEnabled Then
-            method = 3
+            method = PREMIUM_NETWORK
         Else
-            method = 1
+            method = STANDARD_NETWORK
         End If
 
         chkRequireSSL.Checked = HMIPSettings.RequireSSL

@@ -113,11 +113,11 @@ Partial Public Class frmSettings
             End If
         End If
 
-        ' Checking the box selects the premium method (3). Unchecking it returns to standard (1).
+        ' Checking the box selects the premium network. Unchecking it returns to the standard one.
         If sender.checked Then
-            method = 3
+            method = PREMIUM_NETWORK
         Else
-            method = 1
+            method = STANDARD_NETWORK
         End If
         updateRadios()
         cmdApply.Enabled = True
@@ -261,7 +261,7 @@ Partial Public Class frmSettings
         cmdApply.Enabled = True
 
         If sender.Checked Then
-            method = 4
+            method = OPEN_NETWORK
             updateRadios()
         End If
     End Sub
@@ -295,7 +295,7 @@ Partial Public Class frmSettings
         End If
 
         If sender.checked Then
-            method = 3
+            method = PREMIUM_NETWORK
         End If
 
         If sender.checked Then
@@ -313,16 +313,16 @@ Partial Public Class frmSettings
         wasUpdating = updatingSettings
         updatingSettings = True
 
-        ' The field method decides which network radio is checked: 4 open network, 3 premium, 2
-        ' Tor, anything else standard. Handlers that reject a choice call this without changing
+        ' The field method decides which network radio is checked: open network, premium, Tor,
+        ' anything else standard. Handlers that reject a choice call this without changing
         ' method, which puts the radios back to the last accepted network.
-        If method = 4 Then
+        If method = OPEN_NETWORK Then
             rdoOpen.Checked = True
             chkPremium.Checked = False
-        ElseIf method = 3 Then
+        ElseIf method = PREMIUM_NETWORK Then
             chkPremium.Checked = True
             rdoPremium.Checked = True
-        ElseIf method = 2 Then
+        ElseIf method = TOR_NETWORK Then
             chkPremium.Checked = False
             rdoTor.Checked = True
         Else
@@ -398,7 +398,7 @@ Partial Public Class frmSettings
 
     Private Sub rdoStandard_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoStandard.CheckedChanged
         If updatingSettings Then Return
-        If sender.checked Then method = 1
+        If sender.checked Then method = STANDARD_NETWORK
         If sender.checked Then updateRadios()
         cmdApply.Enabled = True
     End Sub
@@ -415,7 +415,7 @@ Partial Public Class frmSettings
         End If
 
         If sender.Checked Then
-            method = 2
+            method = TOR_NETWORK
             updateRadios()
         End If
 
