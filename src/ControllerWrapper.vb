@@ -33,7 +33,6 @@ Public Class ControllerWrapper
         Dim t As Integer
 
         lAnswer = (lQuestion Mod 1000) * (lQuestion Mod 500)
-        sRet = ""
         For t = 1 To 5
             sRet &= lAnswer
             sRet &= "salt"

@@ -59,8 +59,7 @@ Public Class MyAppContext
     Public ReadOnly Property appIcon() As NotifyIcon
         Get
             If Me._ni Is Nothing Then                                       ' should never happen, but just in case!
-                Dim w As New NotifyIcon
-                Return w
+                Return New NotifyIcon
             End If
             Return Me._ni
         End Get

@@ -181,7 +181,6 @@ Public Class ProxySettings
                 ' after the previous.
                 hook = New IntPtr(hook.ToInt64() + structSize)
             Next i
-            hook = Nothing
         End If
         Marshal.FreeHGlobal(entryBufferHook)
         Return rasEntries

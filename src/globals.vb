@@ -17,7 +17,6 @@ Public Class ProgramList
 
     Public Sub buildListBox(ByVal obj As CheckedListBox)
         Dim prog As PremiumProgram
-        Dim catList As New Hashtable
 
         obj.Items.Clear()
         ' Hashtable order is undefined, so the list box order can change between builds.
@@ -29,7 +28,6 @@ Public Class ProgramList
 
     Public Sub syncListBox(ByVal obj As CheckedListBox)
         Dim prog As PremiumProgram
-        Dim idx As Integer
 
         ' Clearing every flag first means anything unchecked in the box ends up disabled. Only the
         ' checked items decide the new state.
@@ -37,7 +35,6 @@ Public Class ProgramList
             prog.IsEnabled = False
         Next
 
-        idx = 0
         For Each prog In obj.CheckedItems
             prog.IsEnabled = True
         Next
@@ -282,7 +279,6 @@ Public Class LocationList
         Dim strLines As String()
         Dim tmpArray As String()
         Dim strLine As String
-        Dim tmpSTR As String
         Dim sl As SubLocation
         Dim lc As Country
         Dim ChangeDetect As Boolean
